@@ -1,0 +1,57 @@
+Imports MicroFour.StrataFrame.Business
+Imports System.ComponentModel
+
+
+<Serializable()> _
+Public Class OrdersBO
+    Inherits _BaseBO
+
+#Region " Component Designer generated code "
+
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Public Sub New()
+        MyBase.New()
+    End Sub
+
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Public Sub New(ByVal Container As IContainer)
+        MyBase.New(Container)
+    End Sub
+
+#End Region
+
+#Region " Table and Fields "
+
+    Public Overrides ReadOnly Property TableName() As String
+        Get
+            Return "Orders"
+        End Get
+    End Property
+
+    Public Overrides ReadOnly Property PrimaryKeyField() As String
+        Get
+            Return "or_pk"
+        End Get
+    End Property
+
+    Public Property or_pk() As Integer
+        Get
+            Return CInt(CurrentRow.Item("or_pk"))
+        End Get
+        Set(ByVal value As Integer)
+            CurrentRow.Item("or_pk") = value
+        End Set
+    End Property
+
+    Public Property or_cust_pk() As Integer
+        Get
+            Return CInt(CurrentRow.Item("or_cust_pk"))
+        End Get
+        Set(ByVal value As Integer)
+            CurrentRow.Item("or_cust_pk") = value
+        End Set
+    End Property
+
+#End Region
+
+End Class
