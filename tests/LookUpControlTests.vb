@@ -42,4 +42,19 @@ Public Class LookUpControlTests
         Assert.Equal({"Code", "PrimaryKey"}, raised)
     End Sub
 
+    <Fact>
+    Public Sub BrowsingByLastNameListsOnlyMatchesAndOkShowsTheChosenCustomer()
+        Dim listed As List(Of String) = BrowseWindow.Answer("cust_LastName", "Smi", -1)
+        _LookUp.cmdBrowse.PerformClick()
+        Assert.Equal({"First Name|Last Name", "John|Smith", "Mary|Smithers"}, listed)
+        Assert.Equal("", _LookUp.txtCode.Text)
+        Assert.Equal("...", _LookUp.lblDesc.Text)
+
+        BrowseWindow.Answer("cust_LastName", "Smi", 1)
+        _LookUp.cmdBrowse.PerformClick()
+        Assert.Equal("2", _LookUp.txtCode.Text)
+        Assert.Equal(2, _LookUp.PrimaryKey)
+        Assert.Equal("Mary", _LookUp.lblDesc.Text)
+    End Sub
+
 End Class

@@ -21,4 +21,17 @@ Public Class OrdersFormTests
         Assert.Equal("or_cust_pk", _Form.CustomersLookUpControl1.BindingField)
     End Sub
 
+    <Fact>
+    Public Sub BrowsingOrdersFindsTheExactNumberAndFillsTheOrdersBO()
+        Dim listed As List(Of String) = BrowseWindow.Answer("or_pk", "100", -1)
+        _Form.cmdBrowse.PerformClick()
+        Assert.Equal({"Order Number"}, listed)
+
+        listed = BrowseWindow.Answer("or_pk", "1003", 0)
+        _Form.cmdBrowse.PerformClick()
+        Assert.Equal({"Order Number", "1003"}, listed)
+        Assert.Equal(1003, _Form.OrdersBO1.or_pk)
+        Assert.Equal(4, _Form.OrdersBO1.or_cust_pk)
+    End Sub
+
 End Class
