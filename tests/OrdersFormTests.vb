@@ -34,4 +34,24 @@ Public Class OrdersFormTests
         Assert.Equal(4, _Form.OrdersBO1.or_cust_pk)
     End Sub
 
+    <Fact>
+    Public Sub TheLookUpFollowsAndEditsTheOrdersCustomerUntilUnbound()
+        Dim lookUp As CustomersLookUpControl = _Form.CustomersLookUpControl1
+        BrowseWindow.Answer("or_pk", "1003", 0)
+        _Form.cmdBrowse.PerformClick()
+        Assert.Equal(4, lookUp.PrimaryKey)
+        Assert.Equal("Maria", lookUp.lblDesc.Text)
+
+        lookUp.txtCode.Text = "5"
+        Assert.Equal(5, _Form.OrdersBO1.or_cust_pk)
+
+        lookUp.BusinessObject = Nothing
+        lookUp.txtCode.Text = "6"
+        Assert.Equal(5, _Form.OrdersBO1.or_cust_pk)
+        BrowseWindow.Answer("or_pk", "1001", 0)
+        _Form.cmdBrowse.PerformClick()
+        Assert.Equal(1, _Form.OrdersBO1.or_cust_pk)
+        Assert.Equal(6, lookUp.PrimaryKey)
+    End Sub
+
 End Class
