@@ -20,6 +20,17 @@ Public Class OrdersBO
 
 #End Region
 
+#Region " .NET Serialization Support"
+
+    ''' <summary>
+    ''' Reads the rows and current row back through _BaseBO, which wires its handlers again.
+    ''' </summary>
+    Protected Sub New(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+        MyBase.New(info, context)
+    End Sub
+
+#End Region
+
 #Region " Table and Fields "
 
     Public Overrides ReadOnly Property TableName() As String
