@@ -47,6 +47,7 @@ Namespace MicroFour.StrataFrame.Business
         ''' Replaces the rows and moves to the first; the bound controls follow.
         ''' </summary>
         Friend Sub Fill(ByVal rows As DataTable, ByVal name As String)
+            ' A DataTable serializes only with a name.
             rows.TableName = name
             _Rows = rows
             _RowIndex = If(rows.Rows.Count > 0, 0, -1)
