@@ -75,13 +75,6 @@ Namespace MicroFour.StrataFrame.UI.Windows.Forms
         Public ReadOnly Property SearchFields As New List(Of SearchFieldItem)
         Public Property BrowseResultsLayout As New BrowseResultsPopulationSettings
 
-        Public Sub New()
-        End Sub
-
-        Public Sub New(ByVal container As IContainer)
-            container.Add(Me)
-        End Sub
-
         Protected Overridable Function IsInheritedBrowseDialog() As Boolean
             Return False
         End Function
