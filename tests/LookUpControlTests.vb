@@ -27,6 +27,18 @@ Public Class LookUpControlTests
         _LookUp.txtCode.Text = "9"
         Assert.Equal(9, _LookUp.PrimaryKey)
         Assert.Equal("...", _LookUp.lblDesc.Text)
+
+        ' A cleared box has no customer.
+        _LookUp.txtCode.Text = ""
+        Assert.Equal(0, _LookUp.PrimaryKey)
+        Assert.Equal("...", _LookUp.lblDesc.Text)
+
+        ' Keys above nine take more than one keystroke; each is typed as a WM_CHAR message.
+        For Each key As Char In "12"
+            Dim keyPress As Message = Message.Create(_LookUp.txtCode.Handle, &H102, New IntPtr(AscW(key)), IntPtr.Zero)
+            _LookUp.txtCode.WindowTarget.OnMessage(keyPress)
+        Next
+        Assert.Equal(12, _LookUp.PrimaryKey)
     End Sub
 
     <Fact>

@@ -60,7 +60,7 @@ Partial Class CustomersLookUpControl
         Me.txtCode.BusinessObjectEvaluated = True
         Me.txtCode.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
         Me.txtCode.Location = New System.Drawing.Point(0, 0)
-        Me.txtCode.MaxLength = 1
+        Me.txtCode.MaxLength = 10
         Me.txtCode.Name = "txtCode"
         Me.txtCode.Size = New System.Drawing.Size(70, 20)
         Me.txtCode.TabIndex = 3

@@ -172,10 +172,12 @@ Public Class CustomersLookUpControl
     Private Sub LoadData(ByVal dataCode As String)
         _IsLoading = True
         Try
-            ' The text must convert to an Integer or this throws. Because _IsLoading is True, the
-            ' PrimaryKey setter stores the key and raises PrimaryKeyChanged but does not call back
-            ' into LoadData.
-            PrimaryKey = CType(dataCode, Integer)   'Set PrimaryKey property to be used in GetFieldValueByPrimaryKey
+            ' Text that is not a whole number, such as a cleared box, gives key 0, the key the control
+            ' starts with. Because _IsLoading is True, the PrimaryKey setter stores the key and raises
+            ' PrimaryKeyChanged but does not call back into LoadData.
+            Dim dataPk As Integer = 0
+            Integer.TryParse(dataCode, dataPk)
+            PrimaryKey = dataPk   'Set PrimaryKey property to be used in GetFieldValueByPrimaryKey
 
             Dim description As String = Me.CustomersBO1.GetFieldValueByPrimaryKey("cust_FirstName", PrimaryKey, False)
             If description = String.Empty Then
@@ -185,7 +187,7 @@ Public Class CustomersLookUpControl
 
             lblDesc.Text = description
         Finally
-            ' This runs in Finally so a failed conversion does not leave _IsLoading stuck at True,
+            ' This runs in Finally so a failed lookup does not leave _IsLoading stuck at True,
             ' which would stop every later reload.
             _IsLoading = False
         End Try
