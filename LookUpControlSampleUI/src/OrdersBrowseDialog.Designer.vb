@@ -45,9 +45,8 @@ Public Class OrdersBrowseDialog
 	'Do not modify it using the code editor.
 	<System.Diagnostics.DebuggerStepThrough()> _
 	Private Sub InitializeComponent()
-        Dim BrowseColumnItem3 As MicroFour.StrataFrame.UI.Windows.Forms.BrowseColumnItem
         Dim BrowseResultsLayout2 As MicroFour.StrataFrame.UI.Windows.Forms.BrowseResultsPopulationSettings = New MicroFour.StrataFrame.UI.Windows.Forms.BrowseResultsPopulationSettings
-        BrowseColumnItem3 = New MicroFour.StrataFrame.UI.Windows.Forms.BrowseColumnItem
+        Dim BrowseColumnItem3 As MicroFour.StrataFrame.UI.Windows.Forms.BrowseColumnItem = New MicroFour.StrataFrame.UI.Windows.Forms.BrowseColumnItem
         Dim SearchFieldItem8 As MicroFour.StrataFrame.UI.Windows.Forms.SearchFieldItem = New MicroFour.StrataFrame.UI.Windows.Forms.SearchFieldItem
         BrowseColumnItem3.ColumnHeaderText = "Order Number"
         BrowseColumnItem3.ColumnHeaderWidth = 60
